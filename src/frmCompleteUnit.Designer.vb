@@ -1,0 +1,43 @@
+Partial Public Class frmCompleteUnit
+    Inherits BaseForm.frmSubformBase
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        '
+        'pnlButton
+        '
+        Me.pnlButton.Name = "pnlButton"
+        '
+        'lblHeader
+        '
+        Me.lblHeader.Name = "lblHeader"
+        '
+        'cmdReset
+        '
+        Me.cmdReset.Name = "cmdReset"
+        '
+        'frmCompleteUnit
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(9, 20)
+        Me.ClientSize = New System.Drawing.Size(680, 324)
+        Me.Name = "frmCompleteUnit"
+        Me.Text = "frmCompleteUnit"
+
+    End Sub
+
+End Class
