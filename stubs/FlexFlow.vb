@@ -25,7 +25,6 @@ Namespace FlexFlow
     End Class
 
     Public Class UnitStatusReason
-        Public Property ID As Integer
         Public Property Description As String
 
         Public Overrides Function ToString() As String

@@ -50,7 +50,7 @@ Namespace StationHost
             Statuses = New List(Of UnitStatus)
             For Each e As XElement In root.<statuses>.<status>
                 Dim status As New UnitStatus With {.ID = CInt(e.@id), .Description = e.@description}
-                status.Reasons.AddRange(From r In e.<reason> Select New UnitStatusReason With {.ID = CInt(r.@id), .Description = r.@description})
+                status.Reasons.AddRange(From r In e.<reason> Select New UnitStatusReason With {.Description = r.@description})
                 Statuses.Add(status)
             Next
             Orders = (From e In root.<orders>.<order> Select New ProductionOrder With {
