@@ -34,7 +34,7 @@ Namespace StationHost
         Public Function CreateForm(ByVal name As String) As Form
             Dim task As FlexFlow.Task = Nothing
             Dim formName As String = If(StationStore.Tasks.TryGetValue(name, task), task.FormName, name)
-            Dim assign As Assembly = Assembly.LoadFrom(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Assign.dll"))
+            Dim assign As Assembly = Assembly.LoadFrom(IO.Path.Combine(IO.Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location), "Assign.dll"))
             Return CType(Activator.CreateInstance(assign.GetType("Assign." & formName, True)), Form)
         End Function
 

@@ -16,7 +16,7 @@ Public MustInherit Class StationTest
     Private ReadOnly m_Forms As New List(Of Form)
 
     Protected Sub New()
-        StationStore.Load(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "station.xml"))
+        StationStore.Load(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(StationTest).Assembly.Location), "station.xml"))
         Console.SetOut(m_Output)
     End Sub
 
