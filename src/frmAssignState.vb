@@ -77,9 +77,9 @@ Public Class frmAssignState : Inherits System.Windows.Forms.Form
             End If
 
         Catch ex As FFSystem.FFException
+            Me.m_ErrorForm.RaiseError("No Unit state found " & txtSN.Text.Trim, "", "")
             Me.txtSN.Text = ""
             Me.txtComment.Text = ""
-            Me.m_ErrorForm.RaiseError("No Unit state found " & txtSN.Text.Trim, "", "")
             Me.txtSN.Focus()
         Catch ex As Exception
             Me.txtSN.Text = ""
@@ -192,8 +192,8 @@ Public Class frmAssignState : Inherits System.Windows.Forms.Form
 
     Private Sub txtSN_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSN.LostFocus
         If Me.txtSN.Text = "" Then : Exit Sub : End If
-        ' m_Unit is set only when Enter is pressed in txtSN. Leaving the box before any lookup
-        ' loads nothing.
+        ' m_Unit is set only when Enter is pressed in txtSN, and any other key there clears it.
+        ' Leaving the box before the lookup of its text loads nothing.
         If m_Unit Is Nothing Then : Exit Sub : End If
 
         Me.LoadUnitState()
@@ -215,10 +215,11 @@ Public Class frmAssignState : Inherits System.Windows.Forms.Form
                     Return
                 End If
             Else
-                ' Any key other than Enter empties the state list. This stops states loaded for
-                ' one serial from being saved against another.
+                ' Any key other than Enter empties the state list and forgets the unit looked up.
+                ' This stops states loaded for one serial from being saved against another.
                 Me.cboState.Items.Clear()
                 Me.cboState.Text = ""
+                m_Unit = Nothing
             End If
 
         Catch ex As Exception

@@ -42,6 +42,13 @@ Public Class frmAssignStateTests
         Raise(screen.cboState, "OnLeave", EventArgs.Empty)
         Assert.Equal("Test-> 20", screen.cboState.SelectedItem)
 
+        Raise(screen.txtSN, "OnKeyPress", New KeyPressEventArgs("2"c))
+        screen.txtSN.Text = "U1002"
+        Raise(screen.txtSN, "OnLostFocus", EventArgs.Empty)
+        Assert.Equal(0, screen.cboState.Items.Count)
+        Click(screen, "cmdSave")
+        Assert.Equal(20, Unit(2).StateID)
+
         Click(screen, "cmdClose")
         Assert.False(screen.Visible)
     End Sub
