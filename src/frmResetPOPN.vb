@@ -32,7 +32,7 @@ Public Class frmResetPOPN
 
     Private Sub GetGlobalSetting()
         Try
-            m_UpgradePN = Me.Task.GetSetting("ChangePartNumber")
+            m_UpgradePN = If(Me.Task.GetSetting("ChangePartNumber"), "")
             ' CBool takes True, False or a number, where nonzero is True; anything else throws,
             ' and DecrementOldPO stays False as DisposeObject left it.
             m_DecrementOldPO = CBool(Me.Task.GetSetting("DecrementOldPO"))
@@ -54,6 +54,9 @@ Public Class frmResetPOPN
 
             If m_UpgradePN.ToUpper = "UP" Then
                 If Me.ProductionOrder Is Nothing Then
+                    Me.ProductionOrder = FlexFlow.ProductionOrderMgr.GetProdOrderWithHighestPriority
+                End If
+                If Me.ProductionOrder Is Nothing Then
                     m_ErrorForm.RaiseError(1000049, "", "")
                     Me.ReloadDefaultTaskGroup()
                     Return
@@ -65,9 +68,6 @@ Public Class frmResetPOPN
                     End If
                 End If
 
-                If Me.ProductionOrder Is Nothing Then
-                    Me.ProductionOrder = FlexFlow.ProductionOrderMgr.GetProdOrderWithHighestPriority
-                End If
                 FlexFlow.ProductionOrderMgr.ResetPoAndUpgradePartNumber(Me.Unit, Me.ProductionOrder, m_DecrementOldPO)
             ElseIf m_UpgradePN.ToUpper = "DOWN" Then
                 ' Lowering passes no target order, unlike raising, which needs one.

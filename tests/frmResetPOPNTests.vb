@@ -18,9 +18,13 @@ Public Class frmResetPOPNTests
         Assert.Equal({10, 4, 5}, StationStore.Orders.Select(Function(o) o.StartedCount))
 
         StationStore.StationOrder = Nothing
-        Assert.Equal("task group reloaded", RunStep("frmResetPOPN", "U1001").Ending)
+        Assert.Equal("closed", RunStep("frmResetPOPN", "U1001").Ending)
+        Assert.Equal({"PN-200", "PO-2001"}, {Unit(1).PartNumber, Unit(1).OrderNumber})
+
+        StationStore.Orders.Clear()
+        Assert.Equal("task group reloaded", RunStep("frmResetPOPN", "U1002").Ending)
         Assert.Contains("MESSAGE 1000049 ", Output)
-        Assert.Equal("PO-1001", Unit(1).OrderNumber)
+        Assert.Equal("PO-1001", Unit(2).OrderNumber)
     End Sub
 
     <Fact>
