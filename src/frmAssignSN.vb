@@ -189,7 +189,7 @@ Public Class frmAssignSN
               Return
             End If
             If Not m_AssignedSN = "" Then
-              If m_AssignedSN.ToUpper Like txtSerialNumber.Text.ToUpper Then
+              If m_AssignedSN.ToUpper = txtSerialNumber.Text.Trim.ToUpper Then
                 CloseSubForm()
               Else
                 Dim strErrorInfo As String = txtSerialNumber.Text & " <> " & m_AssignedSN
