@@ -140,7 +140,7 @@ Public Class frmAssignStatus
         cboReason.Items.Clear()
         cboReason.Text = ""
         cboStatus.Focus()
-        cboStatus.SelectedItem = -1
+        cboStatus.SelectedIndex = -1
 
 
     End Sub
