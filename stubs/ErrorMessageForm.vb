@@ -31,13 +31,7 @@ Namespace ErrorMessage_Form
 
         ''' <summary>A message code shows its text from the station data, then the extra text.</summary>
         Public Sub RaiseError(ByVal code As Integer, Optional ByVal extraText As String = "", Optional ByVal source As String = "") Implements FlexFlow.ffInterfaces.IFFErrorMessageForm.RaiseError
-            Dim text As String
-            Try
-                text = FlexFlow.ConfigurationMgr.GetMessageFromCode(code)
-            Catch ex As FFSystem.FFException
-                text = ex.Message
-            End Try
-            Write(code & " " & text, extraText, source)
+            Write(code & " " & FlexFlow.ConfigurationMgr.GetMessageFromCode(code), extraText, source)
         End Sub
 
         Private Sub Write(ByVal text As String, ByVal extraText As String, ByVal source As String)
