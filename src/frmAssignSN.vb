@@ -40,8 +40,8 @@ Public Class frmAssignSN
 
       m_ReuseSN = CStr(FlexFlow.UtilityMgr.GetCustomData("REUSESN"))
       m_Process = CStr(FlexFlow.UtilityMgr.GetCustomData("PROCESSWHENPASS"))
-      m_SN_Type = Task.GetSetting("ASSIGNSERIALNUMBERTYPE")
-      m_AssignAction = UCase(Task.GetSetting("ASSIGNSNRULE"))
+      m_SN_Type = Task.GetSetting(SN_TYPE)
+      m_AssignAction = UCase(Task.GetSetting(ASSIGNSN_RULE))
       ' An empty rule falls back to "0", where typed numbers are checked against the patterns.
       If m_AssignAction = "" Then
         m_AssignAction = "0"
@@ -99,7 +99,7 @@ Public Class frmAssignSN
         End If
         If Not GeneratedSerialNumber = "" Then
 
-          UnitMgr.AddSerialNumber(Unit, GeneratedSerialNumber, Task.GetSetting("ASSIGNSERIALNUMBERTYPE"))
+          UnitMgr.AddSerialNumber(Unit, GeneratedSerialNumber, Task.GetSetting(SN_TYPE))
           ' The generated number is cleared once attached, so SaveUnsedSN cannot later hand an
           ' attached number back for reuse.
           GeneratedSerialNumber = ""
@@ -117,7 +117,7 @@ Public Class frmAssignSN
           'if not empty add this serailnumber
           If Not GeneratedSerialNumber = "" Then
 
-            UnitMgr.AddSerialNumber(Unit, GeneratedSerialNumber, Task.GetSetting("ASSIGNSERIALNUMBERTYPE"))
+            UnitMgr.AddSerialNumber(Unit, GeneratedSerialNumber, Task.GetSetting(SN_TYPE))
             GeneratedSerialNumber = ""
             SerialNumber = Nothing
             CloseSubForm()
@@ -134,7 +134,7 @@ Public Class frmAssignSN
       ' the operator types one.
       If Not GeneratedSerialNumber = "" And m_AssignAction = "0" Then
         If Not Unit Is Nothing Then
-          UnitMgr.AddSerialNumber(Unit, GeneratedSerialNumber, Task.GetSetting("ASSIGNSERIALNUMBERTYPE"))
+          UnitMgr.AddSerialNumber(Unit, GeneratedSerialNumber, Task.GetSetting(SN_TYPE))
           GeneratedSerialNumber = ""
           SerialNumber = Nothing
           CloseSubForm()
@@ -164,7 +164,7 @@ Public Class frmAssignSN
     Try
       lblSN.Text = ConfigurationMgr.GetLabelTextFromCode(1200119)
       lblPart.Text = ConfigurationMgr.GetLabelTextFromCode(1200120)
-      lblNewSN.Text = Task.GetSetting("ASSIGNSERIALNUMBERTYPE")
+      lblNewSN.Text = Task.GetSetting(SN_TYPE)
     Catch ex As FFException
       m_ErrorForm.RaiseError(ex)
     Catch ex As Exception
@@ -236,7 +236,7 @@ Public Class frmAssignSN
   End Sub
   Private Function CheckPattern(ByVal SerialNumber As String) As Boolean
     Try
-      Dim objsettings As SettingsCollection = Task.GetSettingCollection("ASSIGNSERIALNUMBERPATTERN")
+      Dim objsettings As SettingsCollection = Task.GetSettingCollection(SN_PATTERN)
       Dim objsetting As SettingsCollection.Setting
       For Each objsetting In objsettings
         ' Patterns use VB Like syntax on upper-cased text, so matching ignores case. For example,

@@ -150,13 +150,13 @@ Public Class frmAssignState : Inherits System.Windows.Forms.Form
 
             Dim xmlDoc As New SimpleXMLBuilder
 
-            xmlDoc.MainTag = "STATECHANGED"
-            xmlDoc.AddAttribute("SERIALNUMBER", SERIALNUMBER)
-            xmlDoc.AddAttribute("NEWSTATE", NEWSTATE)
-            xmlDoc.AddAttribute("OLDSTATE", OLDSTATE)
-            xmlDoc.AddAttribute("COMMENT", COMMENT)
+            xmlDoc.MainTag = XML_STATECHANGED_STA
+            xmlDoc.AddAttribute(XML_SERIALNUMBER_STA, SERIALNUMBER)
+            xmlDoc.AddAttribute(XML_NEWSTATE_STA, NEWSTATE)
+            xmlDoc.AddAttribute(XML_OLDSTATE_STA, OLDSTATE)
+            xmlDoc.AddAttribute(XML_COMMENT_STA, COMMENT)
 
-            FlexFlowMgr.LogAction("UNT-StateChanged", xmlDoc, Nothing)
+            FlexFlowMgr.LogAction(ACTIONNAME_STA, xmlDoc, Nothing)
 
         Catch ex As FFSystem.FFException
             Me.m_ErrorForm.RaiseError(ex, "", "")

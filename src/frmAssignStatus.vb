@@ -39,7 +39,7 @@ Public Class frmAssignStatus
             ' False. Any other text is converted to Boolean: "True" or "1" gives True and "0"
             ' gives False. Text that cannot convert throws, is caught below, and leaves the flag
             ' False.
-            m_EnforcedReason = IIf(ConfigurationMgr.GetStationConfigSetting("EnforcedReason") = "", False, ConfigurationMgr.GetStationConfigSetting("EnforcedReason"))
+            m_EnforcedReason = IIf(ConfigurationMgr.GetStationConfigSetting(ENFORCEDREASON) = "", False, ConfigurationMgr.GetStationConfigSetting(ENFORCEDREASON))
         Catch ex As FFSystem.FFException
             m_ErrorForm.RaiseError(ex, "", "")
         Catch e As Exception
@@ -157,13 +157,13 @@ Public Class frmAssignStatus
             ' Reads the form fields directly, so it must run before DoChangeStatus clears them.
             Dim SerialNumber As String = txtSN.Text.Trim
             Dim strComment As String = txtComment.Text.Trim
-            sxBuilder.MainTag = "STATUSCHANGED"
-            sxBuilder.AddAttribute("SERIALNUMBER", SerialNumber)
-            sxBuilder.AddAttribute("NEWSTATUS", NEWSTATUS)
-            sxBuilder.AddAttribute("OLDSTATUS", OLDSTATUS)
-            sxBuilder.AddAttribute("COMMENT", strComment)
+            sxBuilder.MainTag = XML_STATUSCHANGED_STATUS
+            sxBuilder.AddAttribute(XML_SERIALNUMBER_STATUS, SerialNumber)
+            sxBuilder.AddAttribute(XML_NEWSTATE_STATUS, NEWSTATUS)
+            sxBuilder.AddAttribute(XML_OLDSTATE_STATUS, OLDSTATUS)
+            sxBuilder.AddAttribute(XML_COMMENT_STATUS, strComment)
 
-            FlexFlowMgr.LogAction("UNT-StatusChanged", sxBuilder, Nothing)
+            FlexFlowMgr.LogAction(ACTIONNAME_STATUS, sxBuilder, Nothing)
 
         Catch ex As FFSystem.FFException
             m_ErrorForm.RaiseError(ex, "", "")

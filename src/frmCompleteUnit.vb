@@ -66,7 +66,7 @@ Public Class frmCompleteUnit
         Try
             ' UCase turns a missing setting into "", which matches neither mode, so nothing is
             ' changed but the subform still closes.
-            m_CompleteUnit = UCase(Me.Task.GetSetting("COMPLETEUNIT"))
+            m_CompleteUnit = UCase(Me.Task.GetSetting(COMPLETEUNIT))
         Catch ex As FFSystem.FFException
             m_ErrorForm.RaiseError(ex, "", "")
         Catch ex As Exception
