@@ -174,7 +174,7 @@ Public Class frmAssignSN
   End Sub
   Private Sub txtSerialNumber_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSerialNumber.KeyPress
     Try
-      If Asc(e.KeyChar) = 13 Then
+      If Asc(e.KeyChar) = Keys.Enter Then
         If Not txtSerialNumber.Text.Trim = "" Then
           If m_AssignAction = "1" Or m_AssignAction = "0" Then
             AssignSerialNumber(txtSerialNumber.Text.Trim)
