@@ -92,10 +92,7 @@ Public Class frmAssignStatus
             End If
 
             'Get the unit
-            Dim sn As String = txtSN.Text.Trim()
-            Dim ut As String = "ANY"
-            Dim pid As String = ""
-            Dim SelectedUnit As Unit = UnitMgr.GetUnit(sn, ut, pid)
+            Dim SelectedUnit As Unit = UnitMgr.GetUnit(txtSN.Text.Trim, "ANY", "")
             If SelectedUnit Is Nothing Then
                 m_ErrorForm.RaiseError(1000043, txtSN.Text.Trim, "")
                 ShiftFocus(txtSN)
@@ -117,8 +114,7 @@ Public Class frmAssignStatus
             Dim newUnitStatus As UnitStatus = CType(cboStatus.SelectedItem, UnitStatus)
             UnitMgr.ChangeUnitStatus(SelectedUnit, newUnitStatus.Description, cboReason.Text, txtComment.Text)
             'Log Action
-            Dim oldStatus As UnitStatus = CType(cboStatus.SelectedItem, UnitStatus)
-            LogAction(SelectedUnit.Status.ToString, oldStatus.ToString)
+            LogAction(SelectedUnit.Status.ToString, newUnitStatus.ToString)
 
 
             ' LogAction catches its own errors, so a failed log shows its message and then this
