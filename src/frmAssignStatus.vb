@@ -206,7 +206,7 @@ Public Class frmAssignStatus
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         ' A blank serial number ignores the click without a message.
         If Trim(txtSN.Text) = "" Then
             Exit Sub
